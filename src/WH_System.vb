@@ -297,6 +297,17 @@ Module WH_System
 
     End Function
 
+    ''' <summary>
+    ''' The value of the named attribute. A missing node or attribute raises.
+    ''' </summary>
+    Public Function LeseAttribute(oNode As Xml.XmlNode, sName As String) As String
+        LeseAttribute = oNode.Attributes(sName).Value
+    End Function
+
+    Public Function LeseAttributeInt(oNode As Xml.XmlNode, sName As String) As Integer
+        LeseAttributeInt = CInt(LeseAttribute(oNode, sName))
+    End Function
+
     Public Function LeseDomain(sWas As String) As String
         ' Hilfsvariable für Objekt
         Dim oQuery As SelectQuery
