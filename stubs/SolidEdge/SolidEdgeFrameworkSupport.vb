@@ -21,7 +21,6 @@ Namespace SolidEdgeFrameworkSupport
     End Enum
 
     Public Enum DimTermTypeConstants
-        igDimStyleTermArrow = 0
         igDimStyleTermBlank = 1
     End Enum
 

@@ -37,7 +37,7 @@ Namespace System.Management
                 Case "win32_logicaldisk"
                     Dim oRoot As New DriveInfo("/")
                     Dim sId As String = ReadFile("/etc/machine-id")
-                    oFound.Add("Name", "C:", "FreeSpace", oRoot.TotalFreeSpace.ToString(), "Size", oRoot.TotalSize.ToString(),
+                    oFound.Add("Name", "C:", "FreeSpace", oRoot.TotalFreeSpace.ToString(),
                                "VolumeSerialNumber", If(sId Is Nothing, Nothing, sId.Substring(0, 8).ToUpper()))
                 Case "win32_ntdomain"
                     oFound.Add("DomainName", Environment.UserDomainName)
