@@ -56,7 +56,10 @@ Namespace SolidEdgeDraft
             SurfaceFinishSymbols = New SurfaceFinishSymbols(Me)
             Balloons = New Balloons(Me)
             For Each oItem As XElement In e.Elements("SurfaceFinishSymbol")
-                SurfaceFinishSymbols.Add(New SurfaceFinishSymbol()).Read(oItem)
+                ' Read before Add, so that only a symbol the file leaves unnamed gets a new name.
+                Dim oSymbol As New SurfaceFinishSymbol
+                oSymbol.Read(oItem)
+                SurfaceFinishSymbols.Add(oSymbol)
             Next
             For Each oItem As XElement In e.Elements("Balloon")
                 Balloons.Add(New Balloon()).Read(oItem)
