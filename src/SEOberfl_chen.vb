@@ -939,7 +939,7 @@ Public Class SEOberflächen
             PointX = CoordinatesX(1) + DeltaX * 5
             PointY = CoordinatesY(0)
             ' neuer Block 
-            If dtFiltered.Rows.Count > 0 Then
+            If dgvSurfaces.Rows.Count > 0 Then
                 Call NeuerText("(", PointY + DeltaY)
             End If
 
@@ -947,9 +947,9 @@ Public Class SEOberflächen
             ' PointX.
             PointX = PointX - DeltaX * 2
             ' Row values are read from dgvSurfaces in the order the grid shows them, so its
-            ' current sort and filter decide the output order. The loop count comes from
-            ' dtFiltered.
-            For iZ As Integer = 1 To dtFiltered.Rows.Count
+            ' current sort and filter decide the output order. The loop count is the number of
+            ' rows the grid lists.
+            For iZ As Integer = 1 To dgvSurfaces.Rows.Count
                 ' Surface hinzufügen 
                 Call NeuesOZ(iZ - 1)
                 Call NeuerText(",", PointY + DeltaY * 0.5)
@@ -957,14 +957,14 @@ Public Class SEOberflächen
 
             ' Removes the trailing "," written after the last symbol. It is guarded because with
             ' no rows there is no such balloon.
-            If dtFiltered.Rows.Count > 0 Then
+            If dgvSurfaces.Rows.Count > 0 Then
                 .Balloons.Item(.Balloons.Count).Delete()
             End If
 
             ' Moves back three DeltaX so ")" sits close to the last symbol instead of after the
             ' gap left for a comma.
             PointX = PointX - 3 * DeltaX
-            If dtFiltered.Rows.Count > 0 Then
+            If dgvSurfaces.Rows.Count > 0 Then
                 Call NeuerText(")", PointY + DeltaY)
             End If
         End With

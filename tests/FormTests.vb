@@ -104,12 +104,7 @@ Public Class FormTests
             Assert.Equal(4, CInt(.SurfaceLaySymbol))
             Assert.Equal("Oberflächenzeichen", .Layer)
         End With
-        ' Listed symbols in the grid's order, left to right, with "(" before, "," between, ")" after.
-        Dim oSymbole = oView.SurfaceFinishSymbols.Cast(Of SolidEdgeFrameworkSupport.SurfaceFinishSymbol).Skip(1).ToList()
-        Assert.Equal(Of String)(frm.dgvSurfaces.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Ober").Value)),
-                                oSymbole.Select(Function(s) s.Requirements))
-        Dim oTexte = oView.Balloons.Cast(Of SolidEdgeFrameworkSupport.Balloon).Select(Function(b) b.BalloonTextPrefix & b.BalloonTextSuffix)
-        Assert.Equal(Of String)({"("}.Concat(Enumerable.Repeat(",", 8)).Concat({")"}), oTexte)
+        Dim oSymbole = Gelistet_geschrieben(frm)
         Dim x1, y1, x2, y2, xVor As Double
         For Each oSymbol In oSymbole
             oSymbol.Range(x1, y1, x2, y2)
@@ -132,6 +127,32 @@ Public Class FormTests
         Assert.Equal(1, oView.SurfaceFinishSymbols.Count)
         Assert.Equal(0, oView.Balloons.Count)
     End Sub
+
+    <Fact>
+    Public Sub J10_Schreibt_was_das_Gitter_listet()
+        Dim frm As SEOberflächen = Starte()
+        frm.lstFilter.SelectedItem = "Nur bearbeitet"
+        Auslösen(frm.btnSchreiben, "OnClick", EventArgs.Empty)
+        Assert.Equal(4, Gelistet_geschrieben(frm).Count)
+        frm.lstFilter.SelectedItem = "Alle"
+        Auslösen(frm.chkDoppel, "OnClick", EventArgs.Empty)
+        Auslösen(frm.btnSchreiben, "OnClick", EventArgs.Empty)
+        Assert.Equal(12, Gelistet_geschrieben(frm).Count)
+    End Sub
+
+    ''' <summary>
+    ''' Asserts that the block holds, after the general symbol, the rows the grid lists in its order,
+    ''' left to right, with "(" before, "," between and ")" after; returns those symbols.
+    ''' </summary>
+    Private Function Gelistet_geschrieben(frm As SEOberflächen) As List(Of SolidEdgeFrameworkSupport.SurfaceFinishSymbol)
+        Dim oView As SolidEdgeDraft.View = objBlock.DefaultView
+        Dim oSymbole = oView.SurfaceFinishSymbols.Cast(Of SolidEdgeFrameworkSupport.SurfaceFinishSymbol).Skip(1).ToList()
+        Assert.Equal(Of String)(frm.dgvSurfaces.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Ober").Value)),
+                                oSymbole.Select(Function(s) s.Requirements))
+        Dim oTexte = oView.Balloons.Cast(Of SolidEdgeFrameworkSupport.Balloon).Select(Function(b) b.BalloonTextPrefix & b.BalloonTextSuffix)
+        Assert.Equal(Of String)({"("}.Concat(Enumerable.Repeat(",", oSymbole.Count - 1)).Concat({")"}), oTexte)
+        Return oSymbole
+    End Function
 
     <Fact>
     Public Sub J11_Zeichnung_neu_lesen()

@@ -14,11 +14,13 @@ Namespace SolidEdgeFramework
 
     ''' <summary>
     ''' The running Solid Edge. Every instance sees the same session: the open document is the
-    ''' file named by SOLIDEDGE_DOCUMENT, opened once and kept while that variable names it.
+    ''' file named by SOLIDEDGE_DOCUMENT, opened once and kept while that variable names it and
+    ''' nothing else writes the file.
     ''' </summary>
     <ProgId("SolidEdge.Application")>
     Public Class Application
         Private Shared oDocument As SolidEdgeDocument
+        Private Shared dWritten As DateTime
         Private Shared bScreenUpdating As Boolean = True
         Private Shared sStatusBar As String = ""
 
@@ -29,12 +31,14 @@ Namespace SolidEdgeFramework
                     Throw New COMException("No document is open.")
                 End If
                 sFile = Path.GetFullPath(sFile)
-                If oDocument Is Nothing OrElse oDocument.FullName <> sFile Then
+                If oDocument Is Nothing OrElse oDocument.FullName <> sFile OrElse
+                   File.GetLastWriteTimeUtc(sFile) > dWritten Then
                     If Path.GetExtension(sFile).ToLower() = ".dft" Then
                         oDocument = New SolidEdgeDraft.DraftDocument(sFile)
                     Else
                         oDocument = New SolidEdgeDocument(sFile)
                     End If
+                    dWritten = File.GetLastWriteTimeUtc(sFile)
                 End If
                 Return oDocument
             End Get
@@ -82,6 +86,7 @@ Namespace SolidEdgeFramework
             If eCommand = SolidEdgeCommandConstants.seRefreshViewCommand AndAlso
                TypeOf oDocument Is SolidEdgeDraft.DraftDocument Then
                 CType(oDocument, SolidEdgeDraft.DraftDocument).Save()
+                dWritten = File.GetLastWriteTimeUtc(oDocument.FullName)
             End If
         End Sub
     End Class
