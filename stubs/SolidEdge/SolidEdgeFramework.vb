@@ -31,14 +31,14 @@ Namespace SolidEdgeFramework
                     Throw New COMException("No document is open.")
                 End If
                 sFile = Path.GetFullPath(sFile)
-                If oDocument Is Nothing OrElse oDocument.FullName <> sFile OrElse
-                   File.GetLastWriteTimeUtc(sFile) > dWritten Then
+                Dim dFile As DateTime = File.GetLastWriteTimeUtc(sFile)
+                If oDocument Is Nothing OrElse oDocument.FullName <> sFile OrElse dFile > dWritten Then
                     If Path.GetExtension(sFile).ToLower() = ".dft" Then
                         oDocument = New SolidEdgeDraft.DraftDocument(sFile)
                     Else
                         oDocument = New SolidEdgeDocument(sFile)
                     End If
-                    dWritten = File.GetLastWriteTimeUtc(sFile)
+                    dWritten = dFile
                 End If
                 Return oDocument
             End Get
