@@ -789,7 +789,7 @@ Public Class SEOberflächen
                 .Item("Lage") = dicSurfaceLay(CShort(oSFS.SurfaceLaySymbol))
 
                 ' System Name
-                .Item("SysName") = oSFS()
+                .Item("SysName") = oSFS.Name
 
                 ' Blattname 
                 .Item("Blatt") = oSFS.Parent.Name
@@ -815,9 +815,9 @@ Public Class SEOberflächen
         Else
             Wert = 0
 
-            ' "." becomes "," first. For example, "Ra 3.2" turns into "Ra 3,2", and its last token
-            ' "3,2" is parsed with the current culture.
-            sWert = Replace(sWert, ".", ",")
+            ' "," becomes "." first. For example, "Ra 3,2" turns into "Ra 3.2", and its last token
+            ' "3.2" is parsed with the invariant culture, whatever the system's culture.
+            sWert = Replace(sWert, ",", ".")
             ' letzten Wert aus sWert holen
             ' 1. Text nach Leerzeichen teilen
             Dim temp() As String = Split(sWert, " ")
@@ -825,7 +825,7 @@ Public Class SEOberflächen
             If Not (temp(UBound(temp)) Is Nothing) Then
                 ' Wert versuchen zu holen
                 Try
-                    Wert = Double.Parse(temp(UBound(temp)), NumberStyles.Number)
+                    Wert = Double.Parse(temp(UBound(temp)), NumberStyles.Number, CultureInfo.InvariantCulture)
                 Catch exWert As Exception
                     ' Fehler => Wert auf 0 lassen
                     Wert = 0
@@ -1214,7 +1214,7 @@ Public Class SEOberflächen
 
         If Not (oNode Is Nothing) Then
             ' get data
-            txtOberfläche.Text = LeseAttribute(oNode, "value")
+            txtOberfläche.Text = Replace(LeseAttribute(oNode, "value"), "/", vbCrLf)
             txtAufmaß.Text = LeseAttribute(oNode, "allow")
             txtFertigung.Text = LeseAttribute(oNode, "finish")
             txtRichtung.Text = LeseAttribute(oNode, "lay")

@@ -44,7 +44,7 @@ Public Class FormTests
     Public Sub J6_J7_Gespeicherte_Oberfläche_und_Symbolart()
         Dim frm As SEOberflächen = Starte()
         frm.lstSurface.SelectedItem = "MRR Ra1,6/Rz6,3 geschliffen Crossed"
-        Assert.Equal({"Ra 1,6/Rz 6,3", "0,2", "geschliffen", "5"},
+        Assert.Equal({"Ra 1,6" & vbCrLf & "Rz 6,3", "0,2", "geschliffen", "5"},
                      {frm.txtOberfläche.Text, frm.txtAufmaß.Text, frm.txtFertigung.Text, frm.txtRichtung.Text})
         Assert.True(frm.rdb5.Checked)
         Assert.Equal(5, iSurface)
@@ -181,6 +181,14 @@ Public Class FormTests
     Public Sub Wert_und_XPathLiteral()
         Dim frm As SEOberflächen = Starte()
         Assert.Equal({3.2, 0, 0, 25}, {"Ra 3.2", "Ra", "", "N8 Rz 25"}.Select(Function(s) CDbl(Rufe(frm, "Wert", s))))
+        ' A culture whose "," groups thousands reads "3,2" as 3.2 too.
+        Dim oKultur As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+        Try
+            Assert.Equal(3.2, CDbl(Rufe(frm, "Wert", "Ra 3,2")))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = oKultur
+        End Try
         Assert.Equal("'Ra 3,2'", Rufe(frm, "XPathLiteral", "Ra 3,2"))
         Assert.Equal("""O'Neil""", Rufe(frm, "XPathLiteral", "O'Neil"))
         Assert.Equal("concat('a',""'"",'b""c')", Rufe(frm, "XPathLiteral", "a'b""c"))

@@ -2,7 +2,6 @@
 ' finish symbols, balloons and 2D points of a sheet or a block view, with their styles and
 ' extents. Not Solid Edge: each object is kept as one element of the stand-in's drawing file.
 Imports System.Collections
-Imports System.Reflection
 Imports System.Xml.Linq
 Imports SolidEdgeFramework
 
@@ -90,7 +89,6 @@ Namespace SolidEdgeFrameworkSupport
         End Function
     End Class
 
-    <DefaultMember("Name")>
     Public Class SurfaceFinishSymbol
         Inherits Placed
 

@@ -96,12 +96,6 @@ Namespace System.Management
             oObjects.Add(oObject)
         End Sub
 
-        Default Public ReadOnly Property Item(index As Integer) As ManagementObject
-            Get
-                Return oObjects(index)
-            End Get
-        End Property
-
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return oObjects.GetEnumerator()
         End Function
