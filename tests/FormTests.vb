@@ -4,7 +4,7 @@ Imports System.Xml.Linq
 Public Class FormTests
 
     <Fact>
-    Public Sub J3_Jeder_Wert_einmal_oder_jedes_Symbol()
+    Public Sub Jeder_Wert_einmal_oder_jedes_Symbol()
         Dim frm As SEOberflächen = Starte()
         Auslösen(frm.chkDoppel, "OnClick", EventArgs.Empty)
         Assert.Equal(12, frm.dgvSurfaces.Rows.Count)
@@ -16,7 +16,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub J4_Zeile_wählt_Symbol_auf_seinem_Blatt()
+    Public Sub Zeile_wählt_Symbol_auf_seinem_Blatt()
         Dim frm As SEOberflächen = Starte()
         Dim iZeile As Integer = frm.dgvSurfaces.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("Blatt").Value = "Blatt2").Index
         Dim sName As String = frm.dgvSurfaces.Item("SysName", iZeile).Value
@@ -31,7 +31,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub J5_Filter_aus_den_Einstellungen()
+    Public Sub Filter_aus_den_Einstellungen()
         Dim frm As SEOberflächen = Starte()
         frm.lstFilter.SelectedItem = "Nur bearbeitet"
         Assert.Equal(4, frm.dgvSurfaces.Rows.Count)
@@ -41,7 +41,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub J6_J7_Gespeicherte_Oberfläche_und_Symbolart()
+    Public Sub Gespeicherte_Oberfläche_und_Symbolart()
         Dim frm As SEOberflächen = Starte()
         frm.lstSurface.SelectedItem = "MRR Ra1,6/Rz6,3 geschliffen Crossed"
         Assert.Equal({"Ra 1,6" & vbCrLf & "Rz 6,3", "0,2", "geschliffen", "5"},
@@ -54,7 +54,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub J8_Bearbeitungsrichtung_1_bis_9()
+    Public Sub Bearbeitungsrichtung_1_bis_9()
         Dim frm As SEOberflächen = Starte()
         For Each sEingabe As String In {"1", "9", "0", "10", "abc"}
             frm.txtRichtung.Text = sEingabe
@@ -64,7 +64,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub J9_Speichern_unter_Namen()
+    Public Sub Speichern_unter_Namen()
         Dim frm As SEOberflächen = Starte()
         frm.rdb2.Checked = True
         frm.txtOberfläche.Text = "Ra 3,2" & vbCrLf & "Rz 25"
@@ -89,7 +89,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub J10_Schreiben_in_den_Oberflächenblock()
+    Public Sub Schreiben_in_den_Oberflächenblock()
         Dim frm As SEOberflächen = Starte()
         frm.txtOberfläche.Text = "Ra 1,6" & vbCrLf & "Rz 6,3"
         frm.txtRichtung.Text = "4"
@@ -129,7 +129,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub J10_Schreibt_was_das_Gitter_listet()
+    Public Sub Schreibt_was_das_Gitter_listet()
         Dim frm As SEOberflächen = Starte()
         frm.lstFilter.SelectedItem = "Nur bearbeitet"
         Auslösen(frm.btnSchreiben, "OnClick", EventArgs.Empty)
@@ -155,7 +155,7 @@ Public Class FormTests
     End Function
 
     <Fact>
-    Public Sub J11_Zeichnung_neu_lesen()
+    Public Sub Zeichnung_neu_lesen()
         Dim frm As SEOberflächen = Starte()
         Dim sNeu As String = Öffne("MusterOhneBlock.dft")
         frm.btnRefresh.PerformClick()
@@ -165,7 +165,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub J12_Ende_speichert_Fenster_und_hebt_Auswahl_auf()
+    Public Sub Ende_speichert_Fenster_und_hebt_Auswahl_auf()
         Dim frm As SEOberflächen = Starte()
         Auslösen(frm.dgvSurfaces, "OnCellClick", New DataGridViewCellEventArgs(0, 0))
         frm.Left = 120

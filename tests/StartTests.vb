@@ -2,7 +2,7 @@
 Public Class StartTests
 
     <Fact>
-    Public Sub J1_Start_liest_Einstellungen_Fenster_und_Zeichnung()
+    Public Sub Start_liest_Einstellungen_Fenster_und_Zeichnung()
         Dim frm As SEOberflächen = Starte(sGeometry:={"Xpos", -20, "Ypos", 30, "Breite", 5000, "Höhe", 100})
         With frm
             Assert.Equal(objDftDoc.FullName, .txtDatei.Text)
@@ -32,7 +32,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub J1_Englisch_und_Block_aus_Datei()
+    Public Sub Englisch_und_Block_aus_Datei()
         Dim frm As SEOberflächen = Starte("MusterOhneBlock.dft", iLang:=1)
         Assert.Equal("Save", frm.btnSave.Text)
         Assert.Equal("Type ID", frm.dgvSurfaces.Columns("ArtID").HeaderText)
@@ -44,7 +44,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub J2_Lizenzfenster_Registrieren_und_Test()
+    Public Sub Lizenzfenster_Registrieren_und_Test()
         Dim frm As SEOberflächen = Starte()
         Dim frmLizenz As WH_Lizenz = SESurfaceTab.My.MyProject.Forms.WH_Lizenz
         Assert.Equal("FEHLER", sStartMeldung)

@@ -3,7 +3,7 @@ Imports System.IO
 Public Class SystemTests
 
     <Fact>
-    Public Sub J13_Systemcode_und_Leser_von_dieser_Maschine()
+    Public Sub Systemcode_und_Leser_von_dieser_Maschine()
         Dim sFelder() As String = SystemCode().Split(" "c)
         Assert.Equal(Environment.MachineName, sFelder(0))
         Assert.Equal(Konvertiere(Convert.ToUInt64(LeseVolume("VolumeSerialNumber"), 16), cAppNum), sFelder(1))
