@@ -13,7 +13,8 @@ Module Programm
 
     Public ReadOnly sDir As String = Application.StartupPath
     Public ReadOnly sSetUp As String = Path.Combine(sDir, "SESurfaceTabSetUp.xml")
-    Private ReadOnly sSetUpShipped As String = File.ReadAllText(sSetUp)
+    ' A test may save into the settings file, so each start begins from the shipped copy.
+    Private ReadOnly sSetUpShipped As String = File.ReadAllText(Path.Combine(sDir, "SESurfaceTabSetUp.shipped.xml"))
     ''' <summary>The titles of the messages that the last start showed.</summary>
     Public sStartMeldung As String
 
