@@ -1039,7 +1039,6 @@ Public Class SEOberflächen
             .Style.DrivenColor = objSFS0.Style.DrivenColor
 
             .CompressSymbolSize = objSFS0.CompressSymbolSize
-            .CompressSymbolSize = objSFS0.CompressSymbolSize
             ' The grid is read by column position: 2 = ArtID, 4 = Ober, 5 = RWert, 7 = Aufmaß, 8 =
             ' Fertigung, 9 = LageID. This relies on the column order set up in SetzeGrid.
             .SurfaceFinishSymbol = CInt(dgvSurfaces.Item(2, iZ).FormattedValue)
@@ -1153,7 +1152,7 @@ Public Class SEOberflächen
         End If
     End Sub
 
-    Private Sub dgvDSurfacess_CellToolTipTextNeeded(sender As Object, e As DataGridViewCellToolTipTextNeededEventArgs) Handles dgvSurfaces.CellToolTipTextNeeded
+    Private Sub dgvSurfaces_CellToolTipTextNeeded(sender As Object, e As DataGridViewCellToolTipTextNeededEventArgs) Handles dgvSurfaces.CellToolTipTextNeeded
 
         If (e.RowIndex >= 0) Then
             e.ToolTipText = "Klicken Sie eine Zeile an und das entsprechende Symbol" + vbNewLine +
@@ -1181,9 +1180,7 @@ Public Class SEOberflächen
     Private Sub lstFilter_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstFilter.SelectedIndexChanged
         ' Get new XPath 
         Dim sKey As String
-        Dim index As Integer
 
-        index = Me.lstFilter.SelectedIndex + 1
         sKey = CStr(Me.lstFilter.SelectedItem)
 
         sNodes = "/SESurfaceTabSetUp/Filters/Filter" + "[@name=" + XPathLiteral(sKey) + "]"
@@ -1203,10 +1200,8 @@ Public Class SEOberflächen
     Private Sub lstSurface_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstSurface.SelectedIndexChanged
         ' set variables to selected item from list 
         Dim sKey As String
-        Dim index As Integer
         Dim temp As String
 
-        index = Me.lstSurface.SelectedIndex + 1
         sKey = CStr(Me.lstSurface.SelectedItem)
 
         sNodes = "/SESurfaceTabSetUp/Saved/Set" + "[@name=" + XPathLiteral(sKey) + "]"
